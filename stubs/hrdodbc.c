@@ -6,6 +6,7 @@
 #include <sqlext.h>
 #include <odbcinst.h>
 #include <sqlite3.h>
+#include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
 
@@ -37,7 +38,7 @@ SQLRETURN SQL_API SQLDriverConnect(SQLHDBC hdbc, SQLHWND wnd, SQLCHAR *in, SQLSM
     handle *c = hdbc;
     char conn[1024] = "", dsn[256] = "", path[1024] = "";
     char *p;
-    strncpy(conn, (char *)in, inlen == SQL_NTS ? sizeof conn - 1 : (size_t)inlen);
+    snprintf(conn, sizeof conn, "%.*s", inlen == SQL_NTS ? (int)sizeof conn : inlen, (char *)in);
     if ((p = strstr(conn, "DSN=")) != NULL)
         sscanf(p + 4, "%255[^;]", dsn);
     SQLGetPrivateProfileString(dsn, "Database", "", path, sizeof path, "odbc.ini");
