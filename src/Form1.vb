@@ -9,7 +9,7 @@ Public Class Form1
         Dim myOdbcConnection As OdbcConnection
         Dim strODBCConnation As String
         Dim data As OdbcDataReader
-        Dim myCommand As OdbcCommand
+        Dim myCommand As OdbcCommand = Nothing
         Dim mySelectCmd As String = ""
         Dim Result As String = ""
 
@@ -20,7 +20,7 @@ Public Class Form1
         ' Each button writes one column below its label number: field 4 goes to
         ' COL_USER_DEFINED_3, field 5 to _4 and field 6 to _5.
         If RadioButton1.Checked = True Then
-            RadioButton3.Checked = True
+            RadioButton1.Checked = True
             ' Rows missing a state or a county keep their old value; the others get, e.g., TX and
             ' Harris as "TX_Harris".
             mySelectCmd = "Update TABLE_HRD_CONTACTS_V01 Set COL_USER_DEFINED_3 = trim([COL_STATE]&'_'&[COL_CNTY]) Where [COL_CNTY] is not null and [COL_STATE] is not null;"
@@ -37,16 +37,19 @@ Public Class Form1
         End If
 
         myOdbcConnection = New OdbcConnection(strODBCConnation)
-        myOdbcConnection.Open()
-        myCommand = New OdbcCommand(mySelectCmd, myOdbcConnection)
+        Try
+            myOdbcConnection.Open()
+            myCommand = New OdbcCommand(mySelectCmd, myOdbcConnection)
 
-        data = myCommand.ExecuteReader()
+            data = myCommand.ExecuteReader()
 
-        Label3.Text = Result
-        myOdbcConnection.Close()
-        data.Close()
-        myCommand.Dispose()
-        myOdbcConnection.Dispose()
+            Label3.Text = Result
+            myOdbcConnection.Close()
+            data.Close()
+        Finally
+            If myCommand IsNot Nothing Then myCommand.Dispose()
+            myOdbcConnection.Dispose()
+        End Try
 
     End Sub
     

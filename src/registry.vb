@@ -34,6 +34,7 @@ Module registry
                     ' Child keys are read only when the version key has no Version value of its
                     ' own.
                     If name <> "" Then
+                        versionKey.Close()
                         Continue For
                     End If
                     For Each subKeyName As String In versionKey.GetSubKeyNames()
@@ -55,8 +56,10 @@ Module registry
                                 Console.WriteLine("  " & subKeyName & "  " & name)
                             End If
                         End If
+                        subKey.Close()
 
                     Next
+                    versionKey.Close()
 
                 End If
             Next

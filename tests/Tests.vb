@@ -52,6 +52,8 @@ Module Tests
                 form.Show()
                 Dim choice = {form.RadioButton1, form.RadioButton2, form.RadioButton3}(field - 4)
                 choice.Checked = True
+                ' A second press writes the same field again.
+                form.prepare.PerformClick()
                 form.prepare.PerformClick()
                 Expect("Data Updated into Custom Field " & field, form.Label3.Text)
             End Using
