@@ -7,15 +7,15 @@ Public Class Form1
 
     Private Sub prepare_Click(sender As Object, e As EventArgs) Handles prepare.Click
         Dim myOdbcConnection As OdbcConnection
-        Dim strODBCConnation As String
+        Dim strODBCConnection As String
         Dim data As OdbcDataReader
         Dim myCommand As OdbcCommand = Nothing
-        Dim mySelectCmd As String = ""
+        Dim myUpdateCmd As String = ""
         Dim Result As String = ""
 
 
         ' This ODBC data source name must exist on the machine, or Open throws.
-        strODBCConnation = "FIL=MS Access;DSN=HRD My Logbook - Access"
+        strODBCConnection = "FIL=MS Access;DSN=HRD My Logbook - Access"
 
         ' Each button writes one column below its label number: field 4 goes to
         ' COL_USER_DEFINED_3, field 5 to _4 and field 6 to _5.
@@ -23,23 +23,23 @@ Public Class Form1
             RadioButton1.Checked = True
             ' Rows missing a state or a county keep their old value; the others get, e.g., TX and
             ' Harris as "TX_Harris".
-            mySelectCmd = "Update TABLE_HRD_CONTACTS_V01 Set COL_USER_DEFINED_3 = trim([COL_STATE]&'_'&[COL_CNTY]) Where [COL_CNTY] is not null and [COL_STATE] is not null;"
+            myUpdateCmd = "Update TABLE_HRD_CONTACTS_V01 Set COL_USER_DEFINED_3 = trim([COL_STATE]&'_'&[COL_CNTY]) Where [COL_CNTY] is not null and [COL_STATE] is not null;"
             'create string to update constituency/division/district field
             Result = "Data Updated into Custom Field 4"
         ElseIf RadioButton2.Checked = True Then
-            mySelectCmd = "Update TABLE_HRD_CONTACTS_V01 Set COL_USER_DEFINED_4 = trim([COL_STATE]&'_'&[COL_CNTY]) Where [COL_CNTY] is not null and [COL_STATE] is not null;"
+            myUpdateCmd = "Update TABLE_HRD_CONTACTS_V01 Set COL_USER_DEFINED_4 = trim([COL_STATE]&'_'&[COL_CNTY]) Where [COL_CNTY] is not null and [COL_STATE] is not null;"
             'create string to update constituency/division/district field
             Result = "Data Updated into Custom Field 5"
         ElseIf RadioButton3.Checked = True Then
-            mySelectCmd = "Update TABLE_HRD_CONTACTS_V01 Set COL_USER_DEFINED_5 = trim([COL_STATE]&'_'&[COL_CNTY]) Where [COL_CNTY] is not null and [COL_STATE] is not null;"
+            myUpdateCmd = "Update TABLE_HRD_CONTACTS_V01 Set COL_USER_DEFINED_5 = trim([COL_STATE]&'_'&[COL_CNTY]) Where [COL_CNTY] is not null and [COL_STATE] is not null;"
             'create string to update constituency/division/district field
             Result = "Data Updated into Custom Field 6"
         End If
 
-        myOdbcConnection = New OdbcConnection(strODBCConnation)
+        myOdbcConnection = New OdbcConnection(strODBCConnection)
         Try
             myOdbcConnection.Open()
-            myCommand = New OdbcCommand(mySelectCmd, myOdbcConnection)
+            myCommand = New OdbcCommand(myUpdateCmd, myOdbcConnection)
 
             data = myCommand.ExecuteReader()
 
