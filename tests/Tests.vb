@@ -1,4 +1,4 @@
-' Runs the jobs through the program's own Form1 and registry module, from the project's top
+' Tests the program through its own Form1 and registry module, from the project's top
 ' folder with ODBCSYSINI=stubs, and ends with the line "N passed, N failed".
 Module Tests
 
